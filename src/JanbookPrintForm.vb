@@ -181,6 +181,8 @@ Public Class JanbookPrintForm
     End Sub
 
     Private Sub FrmH9712MK_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        ' Mono raises Shown even after a broken definition file closed the form in Load.
+        If IsDisposed Then Exit Sub
         'ヘッダー情報の設定
         CntHP.mcntHP_Init()
         CntFP.mcntFP_Init()
