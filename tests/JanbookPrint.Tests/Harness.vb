@@ -14,7 +14,7 @@ Public Module Harness
     Public ReadOnly gcolMessages As New List(Of String)
     Public ReadOnly gcolErrors As New List(Of String)
     Private ReadOnly mqueDialogs As New Queue(Of Action(Of Form))
-    Private ReadOnly mhshHandled As New HashSet(Of Form)
+    Private ReadOnly mdicSeen As New Dictionary(Of Form, Date)
     Private ReadOnly mqueActions As New BlockingCollection(Of Action)
     Private mthrUI As Thread
     Private mtmrWatch As System.Windows.Forms.Timer
@@ -43,6 +43,9 @@ Public Module Harness
                             Catch ex As Exception
                                 exErr = ex
                             End Try
+                            If exErr Is Nothing AndAlso gcolErrors.Count > 0 Then
+                                exErr = New Exception(String.Join(vbLf, gcolErrors))
+                            End If
                             For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
                                 frm.Close()
                             Next
@@ -61,23 +64,62 @@ Public Module Harness
         mqueDialogs.Enqueue(act)
     End Sub
 
+    ''' <summary>A search dialog handler: notes the listed codes, then picks strCode (Nothing: cancels).</summary>
+    Public Function PickIn(ByVal strCode As String, Optional ByVal colListed As List(Of String) = Nothing) As Action(Of Form)
+        Return Sub(frm)
+                   Dim lvw = Ctl(Of ListView)(frm, "lvwLIST")
+                   colListed?.AddRange(lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                   If strCode Is Nothing Then
+                       Ctl(Of Button)(frm, "btnCancel").PerformClick()
+                   Else
+                       lvw.Items.Cast(Of ListViewItem).First(Function(i) i.Text = strCode).Selected = True
+                       Ctl(Of Button)(frm, "btnOK").PerformClick()
+                   End If
+               End Sub
+    End Function
+
+    ''' <summary>A password dialog handler that enters strPassWord.</summary>
+    Public Function EnterPassWord(ByVal strPassWord As String) As Action(Of Form)
+        Return Sub(frm)
+                   Ctl(Of TextBox)(frm, "txtPassWord").Text = strPassWord
+                   Ctl(Of Button)(frm, "btnOK").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Answers a modal dialog once it has been open for 200 ms, so that its Load has run. A handler
+    ''' that throws is noted as an error and its dialog closed.
+    ''' </summary>
     Private Sub subWatch(sender As Object, e As EventArgs)
-        mhshHandled.RemoveWhere(Function(f) Not f.Visible)
+        For Each frm As Form In mdicSeen.Keys.Where(Function(f) Not f.Visible).ToList
+            mdicSeen.Remove(frm)
+        Next
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            If Not frm.Modal OrElse Not frm.Visible OrElse mhshHandled.Contains(frm) Then
+            If Not frm.Modal OrElse Not frm.Visible Then
                 Continue For
             End If
-            mhshHandled.Add(frm)
-            Dim fldText = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            If fldText IsNot Nothing Then
-                gcolMessages.Add(CStr(fldText.GetValue(frm)))
-                frm.Close()
-            ElseIf mqueDialogs.Count > 0 Then
-                mqueDialogs.Dequeue()(frm)
-            Else
-                gcolErrors.Add("unexpected dialog " & frm.Text)
-                frm.Close()
+            If Not mdicSeen.ContainsKey(frm) Then
+                mdicSeen(frm) = Now
             End If
+            If mdicSeen(frm) = Date.MinValue OrElse (Now - mdicSeen(frm)).TotalMilliseconds < 200 Then
+                Continue For
+            End If
+            mdicSeen(frm) = Date.MinValue
+            Dim fldText = frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Try
+                If fldText IsNot Nothing Then
+                    gcolMessages.Add(CStr(fldText.GetValue(frm)))
+                    frm.Close()
+                ElseIf mqueDialogs.Count > 0 Then
+                    mqueDialogs.Dequeue()(frm)
+                Else
+                    gcolErrors.Add("unexpected dialog " & frm.Text)
+                    frm.Close()
+                End If
+            Catch ex As Exception
+                gcolErrors.Add(ex.ToString)
+                frm.Close()
+            End Try
         Next
     End Sub
 
@@ -140,6 +182,7 @@ Public Module Harness
         mcnnMate = New NpgsqlConnection
         gdtbMain = New DataTable
         gdtbMaker = Nothing
+        ReDim gudt項目Data(gintMax項目)
         gblnChk_Cancel = False
         gcolMessages.Clear()
         gcolErrors.Clear()
@@ -158,6 +201,7 @@ Public Module Harness
 
     ''' <summary>Focuses the control and sends the keys to it, as typed.</summary>
     Public Sub TypeKeys(ByVal objControl As Control, ByVal strKeys As String)
+        objControl.FindForm().Activate()
         objControl.Focus()
         Pump(100)
         SendKeys.SendWait(strKeys)

@@ -46,12 +46,15 @@ Public Class StartTests
         DbReset()
         WriteSettings(10)
         File.WriteAllText(mstrDefFile, "<XmlData><Xml名称>broken")
-        RunUI(Sub()
-                  Dim frm = StartForm()
-                  Assert.True(frm.IsDisposed OrElse Not frm.Visible)
-                  Assert.Equal({"XML画面定義ファイルが異常です"}, gcolMessages)
-              End Sub)
-        File.Delete(mstrDefFile)
+        Try
+            RunUI(Sub()
+                      Dim frm = StartForm()
+                      Assert.True(frm.IsDisposed OrElse Not frm.Visible)
+                      Assert.Equal({"XML画面定義ファイルが異常です"}, gcolMessages)
+                  End Sub)
+        Finally
+            File.Delete(mstrDefFile)
+        End Try
     End Sub
 
 End Class
