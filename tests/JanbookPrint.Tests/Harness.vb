@@ -199,12 +199,33 @@ Public Module Harness
         Return CType(frm.Controls.Find(strName, True)(0), T)
     End Function
 
-    ''' <summary>Focuses the control and sends the keys to it, as typed.</summary>
-    Public Sub TypeKeys(ByVal objControl As Control, ByVal strKeys As String)
-        objControl.FindForm().Activate()
-        objControl.Focus()
-        Pump(100)
-        SendKeys.SendWait(strKeys)
+    ''' <summary>
+    ''' Focuses the control (unless Nothing), then types strText and presses the keys (xdotool key
+    ''' names) as real X input to the active window.
+    ''' </summary>
+    Public Sub TypeKeys(ByVal objControl As Control, ByVal strText As String, ParamArray strKeys() As String)
+        If objControl IsNot Nothing Then
+            objControl.FindForm().Activate()
+            objControl.Focus()
+            Pump(100)
+        End If
+        If strText <> "" Then
+            subXdotool("type --delay 20 """ & strText & """")
+        End If
+        For Each strKey As String In strKeys
+            subXdotool("key " & strKey)
+        Next
+    End Sub
+
+    ''' <summary>Clicks the screen point as a mouse would.</summary>
+    Public Sub ClickAt(ByVal ptScreen As Drawing.Point)
+        subXdotool("mousemove " & ptScreen.X & " " & ptScreen.Y & " click 1")
+    End Sub
+
+    Private Sub subXdotool(ByVal strArgs As String)
+        Using prc As Process = Process.Start(New ProcessStartInfo("xdotool", strArgs) With {.UseShellExecute = False})
+            PumpUntil(Function() prc.HasExited)
+        End Using
         Pump()
     End Sub
 
