@@ -78,6 +78,29 @@ Public Module Harness
                End Sub
     End Function
 
+    ''' <summary>
+    ''' A save dialog handler: notes the folder it shows, then saves as strFile (Nothing: cancels).
+    ''' </summary>
+    Public Function SaveAs(ByVal strFile As String, Optional ByVal colFolder As List(Of String) = Nothing) As Action(Of Form)
+        Return Sub(frm)
+                   Dim colAll As New List(Of Control)
+                   Dim subWalk As Action(Of Control) = Sub(c)
+                                                          colAll.Add(c)
+                                                          For Each objChild As Control In c.Controls
+                                                              subWalk(objChild)
+                                                          Next
+                                                      End Sub
+                   subWalk(frm)
+                   colFolder?.Add(colAll.First(Function(c) c.GetType.Name = "DirComboBox").Text)
+                   If strFile Is Nothing Then
+                       colAll.OfType(Of Button).First(Function(b) b.Text = "Cancel").PerformClick()
+                   Else
+                       colAll.OfType(Of ComboBox).First(Function(c) Not c.Text.Contains("(*.")).Text = strFile
+                       colAll.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                   End If
+               End Sub
+    End Function
+
     ''' <summary>A password dialog handler that enters strPassWord.</summary>
     Public Function EnterPassWord(ByVal strPassWord As String) As Action(Of Form)
         Return Sub(frm)
