@@ -8,13 +8,11 @@ Namespace NnsTextBox
         Inherits TextBox
 
         Public Enum CHAR_MODE
-            全角
-            半角
             混在
+            半角
         End Enum
         Public Enum USE_MODE
             Normal
-            Numeric
         End Enum
 
         Private Shared ReadOnly mencShift_JIS As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")

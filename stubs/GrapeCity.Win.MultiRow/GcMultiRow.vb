@@ -7,16 +7,16 @@ Imports System.ComponentModel
 
 Namespace GrapeCity.Win.MultiRow
 
-    Public Enum LineStyle : None : Thin : End Enum
-    Public Enum ResizeMode : None : Horizontal : Vertical : Both : End Enum
-    Public Enum MultiRowSelectionMode : None : ContainedCells : AllCells : End Enum
+    Public Enum LineStyle : Thin : End Enum
+    Public Enum ResizeMode : None : End Enum
+    Public Enum MultiRowSelectionMode : ContainedCells : AllCells : End Enum
     Public Enum MultiRowContentAlignment : TopLeft : MiddleLeft : MiddleCenter : MiddleRight : End Enum
     Public Enum TextEffect : Normal : Flat : End Enum
     Public Enum MultiRowTextImageRelation : ImageBeforeText : End Enum
-    Public Enum MultiRowTriState : NotSet : [True] : [False] : End Enum
+    Public Enum MultiRowTriState : [True] : [False] : End Enum
     Public Enum ImeSentenceMode : Normal : End Enum
-    Public Enum CellButtonVisibility : NotShown : ShowAlways : End Enum
-    Public Enum HoverDirection : None : Horizontal : End Enum
+    Public Enum CellButtonVisibility : NotShown : End Enum
+    Public Enum HoverDirection : None : End Enum
     Public Enum MultiRowHatchStyle : None : End Enum
     Public Enum GradientStyle : None : ForwardDiagonal : End Enum
     Public Enum GradientDirection : Top : Left : End Enum
@@ -25,8 +25,8 @@ Namespace GrapeCity.Win.MultiRow
     Public Enum CellNoteLineStyle : DashDot : End Enum
     Public Enum TextAdjustment : Resizing : End Enum
     Public Enum SplitMode : None : End Enum
-    Public Enum ViewMode : [Default] : Page : End Enum
-    Public Enum EditMode : EditOnEnter : EditOnKeystrokeOrShortcutKey : EditProgrammatically : End Enum
+    Public Enum ViewMode : Page : End Enum
+    Public Enum EditMode : EditOnKeystrokeOrShortcutKey : End Enum
     Public Enum SelectionActions : MoveToNextCell : End Enum
 
     Public Class Line

@@ -19,7 +19,7 @@ Public Class ItemListTests
     End Function
 
     <Fact>
-    Public Sub BrandCode_KnownShowsName_UnknownNone_EmptyTakesInitFrom()
+    Public Sub BrandCode_ByteLimit_KnownShowsName_UnknownNone_EmptyTakesInitFrom()
         DbReset()
         WriteSettings(10)
         RunUI(Sub()
@@ -32,6 +32,9 @@ Public Class ItemListTests
                   Assert.Equal("", lblMAKERNM.Text)
                   TypeKeys(txtMAKER, "", "Delete", "Return")
                   Assert.Equal("0", txtMAKER.Text)
+                  TypeKeys(txtMAKER, "", "Delete")
+                  TypeKeys(Nothing, "1234567")
+                  Assert.Equal("12345", txtMAKER.Text)
               End Sub)
     End Sub
 
