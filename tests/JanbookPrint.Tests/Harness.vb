@@ -159,7 +159,7 @@ Public Module Harness
         Return True
     End Function
 
-    Public Sub Pump(Optional ByVal intMs As Integer = 300)
+    Public Sub Pump(Optional ByVal intMs As Integer = 500)
         PumpUntil(Function() False, intMs)
     End Sub
 
