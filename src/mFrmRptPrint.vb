@@ -14,7 +14,7 @@ Public Class mFrmRptPrint
     Private mintRow As Integer                                  '次に描く行
     Private mintPage As Integer                                 '描いたページ数
     Private mintPages As Integer                                '総ページ数
-    Private WithEvents ppcPREVIEW As New PrintPreviewControl With {.Name = "ppcPREVIEW", .Dock = DockStyle.Fill, .AutoZoom = True}
+    Private ReadOnly picPREVIEW As New PictureBox With {.Name = "picPREVIEW", .Dock = DockStyle.Fill, .SizeMode = PictureBoxSizeMode.Zoom, .BackColor = Color.Gray}
     Private ReadOnly lblPAGE As New Label With {.Name = "lblPAGE", .Dock = DockStyle.Top, .Height = 24, .TextAlign = ContentAlignment.MiddleCenter}
     Private ReadOnly mobjWriter As New ZXing.BarcodeWriter With {.Options = New ZXing.Common.EncodingOptions With {.Height = 60, .Width = 240, .Margin = 4}}
 
@@ -23,7 +23,7 @@ Public Class mFrmRptPrint
         ClientSize = New Size(700, 900)
         StartPosition = FormStartPosition.CenterParent
         KeyPreview = True
-        Controls.Add(ppcPREVIEW)
+        Controls.Add(picPREVIEW)
         Controls.Add(lblPAGE)
     End Sub
 
@@ -33,8 +33,7 @@ Public Class mFrmRptPrint
         Select Case gintPrintType
             Case 1  '表示
                 Text = gHeaderTitle & " " & gstrPGMID
-                ppcPREVIEW.Document = mobjDoc
-                subPage_Show(0)
+                subPage_Show(1)
             Case 2  '即印字
                 If gstrPrinterNm <> "" Then
                     mobjDoc.PrinterSettings.PrinterName = gstrPrinterNm
@@ -132,15 +131,19 @@ Public Class mFrmRptPrint
         End Using
     End Sub
 
+    ''' <summary>Draws page intPage (1 to mintPages) into the preview; mintPage is then the page shown.</summary>
     Private Sub subPage_Show(ByVal intPage As Integer)
-        ppcPREVIEW.StartPage = Math.Min(Math.Max(intPage, 0), mintPages - 1)
-        lblPAGE.Text = (ppcPREVIEW.StartPage + 1) & " / " & mintPages & " ページ  (PageUp / PageDown, Esc: 閉じる)"
+        mintPage = Math.Min(Math.Max(intPage, 1), mintPages) - 1
+        mintRow = mintPage * mintPAGE_ROWS
+        picPREVIEW.Image?.Dispose()
+        picPREVIEW.Image = fncPage_Draw()
+        lblPAGE.Text = mintPage & " / " & mintPages & " ページ  (PageUp / PageDown, Esc: 閉じる)"
     End Sub
 
     Private Sub mFrmRptPrint_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
-            Case Keys.PageDown : subPage_Show(ppcPREVIEW.StartPage + 1)
-            Case Keys.PageUp : subPage_Show(ppcPREVIEW.StartPage - 1)
+            Case Keys.PageDown : subPage_Show(mintPage + 1)
+            Case Keys.PageUp : subPage_Show(mintPage - 1)
             Case Keys.Escape : Close()
         End Select
     End Sub

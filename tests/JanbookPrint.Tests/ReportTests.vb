@@ -52,18 +52,25 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub F5_ShowsThePagesInThePreview()
+    Public Sub F5_PreviewTurnsThePagesAndEscClosesIt()
         subItems()
         Dim colPages As New List(Of String)
         RunUI(Sub()
-                  fncStart_A100()
-                  OnDialog(Sub(frm)
-                               colPages.Add(Ctl(Of Label)(frm, "lblPAGE").Text)
-                               frm.Close()
+                  Dim frm = fncStart_A100()
+                  OnDialog(Sub(frmPreview)
+                               colPages.Add(Ctl(Of Label)(frmPreview, "lblPAGE").Text)
+                               TypeKeys(Nothing, "", "Next")
+                               colPages.Add(Ctl(Of Label)(frmPreview, "lblPAGE").Text)
+                               Dim blnClosing As Boolean
+                               AddHandler frmPreview.FormClosing, Sub() blnClosing = True
+                               TypeKeys(Nothing, "", "Escape")
+                               Assert.True(blnClosing, "Esc did not close the preview")
                            End Sub)
                   TypeKeys(Nothing, "", "F5")
+                  TypeKeys(Nothing, "", "F3")
+                  Assert.Equal(0, Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(frm, "MrsMEISAI").RowCount)
               End Sub)
-        Assert.StartsWith("1 / 2 ページ", colPages.Single)
+        Assert.Equal({"1 / 2 ページ  (PageUp / PageDown, Esc: 閉じる)", "2 / 2 ページ  (PageUp / PageDown, Esc: 閉じる)"}, colPages)
     End Sub
 
     <Fact>
