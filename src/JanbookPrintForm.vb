@@ -1239,8 +1239,8 @@ Public Class JanbookPrintForm
                     Else
                         .mblnInCond1_Flag = False
                         .mstrInCond1_Name = Replace(gudt項目Data(1).mstrName, "*", "")
-                        .mlngInCond1_From = CType(txtMAKER.Text, Integer)
-                        .mlngInCond1_To = CType(txtMAKER.Text, Integer)
+                        .mlngInCond1_From = Val(txtMAKER.Text)
+                        .mlngInCond1_To = Val(txtMAKER.Text)
 
                     End If
             End Select
@@ -1277,6 +1277,7 @@ Public Class JanbookPrintForm
             End If
 
         End With
+        sub_form.Dispose()
 
     End Sub
 
@@ -1462,7 +1463,7 @@ Public Class JanbookPrintForm
                 gblnERR_On = True
             End If
 
-            intCd = CInt(txtMAKER.Text)
+            intCd = Val(txtMAKER.Text)
 
             lblMAKERNM.Text = fncMaker_Nm_Get(intCd)
         End If

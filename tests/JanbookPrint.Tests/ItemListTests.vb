@@ -19,7 +19,7 @@ Public Class ItemListTests
     End Function
 
     <Fact>
-    Public Sub BrandCode_ByteLimit_KnownShowsName_UnknownNone_EmptyTakesInitFrom()
+    Public Sub BrandCode_ByteLimit_KnownShowsName_UnknownOrLettersNone_EmptyTakesInitFrom()
         DbReset()
         WriteSettings(10)
         RunUI(Sub()
@@ -28,6 +28,8 @@ Public Class ItemListTests
                   Dim lblMAKERNM = Ctl(Of Label)(frm, "lblMAKERNM")
                   TypeKeys(txtMAKER, "5", "Return")
                   Assert.Equal("ブランドA", lblMAKERNM.Text)
+                  TypeKeys(txtMAKER, "A-100", "Return")
+                  Assert.Equal("", lblMAKERNM.Text)
                   TypeKeys(txtMAKER, "99", "Return")
                   Assert.Equal("", lblMAKERNM.Text)
                   TypeKeys(txtMAKER, "", "Delete", "Return")

@@ -44,7 +44,7 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub HomeInItem_ListsTheBrandsItems_AddsPickedRows()
+    Public Sub HomeInItem_ListsTheBrandsItems_AddsPickedRows_BrandWithLettersByItsNumber()
         DbReset()
         WriteSettings(10)
         DbExec("INSERT INTO HINBAN VALUES (1, 5, 'A-100', 'シャツ', '白', 1000, 1), (1, 7, 'B-200', 'パンツ', '黒', 2000, 1);" &
@@ -59,6 +59,10 @@ Public Class SearchTests
                   Dim grd = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(frm, "MrsMEISAI")
                   Assert.Equal(2, grd.RowCount)
                   Assert.Equal("シャツ", grd(0, "SYOHN_NM").Value)
+                  OnDialog(PickIn(Nothing, colListed))
+                  TypeKeys(Ctl(Of TextBox)(frm, "txtMAKER"), "5x")
+                  TypeKeys(Ctl(Of TextBox)(frm, "txtHINBAN"), "", "Home")
+                  Assert.Equal({"A-100", "A-100"}, colListed)
               End Sub)
     End Sub
 
