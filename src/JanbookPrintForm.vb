@@ -1049,7 +1049,7 @@ Public Class JanbookPrintForm
     End Sub
     Private Sub subXml_to_項目Data()
 
-        [gudt項目Data](0).mintHome = 14         'ホームポジション
+        gudt項目Data(0).mintHome = 14         'ホームポジション
 
         'Xmlデータ変換
         Dim strXmlData As String()
@@ -1079,45 +1079,45 @@ Public Class JanbookPrintForm
     Private Sub sub各項目定義変換処理(ByVal strData() As String,
                                           ByVal intI As Integer)
         '項目タイトル
-        [gudt項目Data](intI).mstrName = strData(1)
+        gudt項目Data(intI).mstrName = strData(1)
         '項目フラグ
-        [gudt項目Data](intI).mintFlag = CType(strData(2), Integer)
+        gudt項目Data(intI).mintFlag = CType(strData(2), Integer)
         '後処理キーコード値
-        [gudt項目Data](intI).mintKey = CType(strData(3), Integer)
+        gudt項目Data(intI).mintKey = CType(strData(3), Integer)
         'Ｘ軸開始位置
-        [gudt項目Data](intI).mintPosX = CType(strData(4), Integer)
+        gudt項目Data(intI).mintPosX = CType(strData(4), Integer)
         'Ｙ軸開始位置
-        [gudt項目Data](intI).mintPosY = CType(strData(5), Integer)
+        gudt項目Data(intI).mintPosY = CType(strData(5), Integer)
         'TabIndex
-        [gudt項目Data](intI).mintIndex = CType(strData(6), Integer)
+        gudt項目Data(intI).mintIndex = CType(strData(6), Integer)
         'TabStop
-        [gudt項目Data](intI).mintTabStop = CType(strData(7), Integer)
+        gudt項目Data(intI).mintTabStop = CType(strData(7), Integer)
         'ホームボタン
-        [gudt項目Data](intI).mintHome = CType(strData(8), Integer)
+        gudt項目Data(intI).mintHome = CType(strData(8), Integer)
         '表示順序
-        [gudt項目Data](intI).mintOrder = CType(strData(9), Integer)
+        gudt項目Data(intI).mintOrder = CType(strData(9), Integer)
         'メモ帳タイトル
-        [gudt項目Data](intI).mintNoteFlag = CType(strData(10), Integer)
+        gudt項目Data(intI).mintNoteFlag = CType(strData(10), Integer)
         'メモ帳内容
-        [gudt項目Data](intI).mstrNoteContents = strData(11)
+        gudt項目Data(intI).mstrNoteContents = strData(11)
         'テキスト相互
-        If [gudt項目Data](intI).mintFlag = 1 Then
-            [gudt項目Data](intI).mintToTxtFlag = CType(strData(12), Integer)
+        If gudt項目Data(intI).mintFlag = 1 Then
+            gudt項目Data(intI).mintToTxtFlag = CType(strData(12), Integer)
         Else
-            [gudt項目Data](intI).mintToTxtFlag = 0
+            gudt項目Data(intI).mintToTxtFlag = 0
         End If
         '初期値FROM
-        [gudt項目Data](intI).mlngInitFrom = CType(strData(13), Long)
+        gudt項目Data(intI).mlngInitFrom = CType(strData(13), Long)
         '初期値TO
-        [gudt項目Data](intI).mlngInitTo = CType(strData(14), Long)
+        gudt項目Data(intI).mlngInitTo = CType(strData(14), Long)
         '項目最大バイト数
-        [gudt項目Data](intI).mintNnsMaxByte = CType(strData(15), Integer)
+        gudt項目Data(intI).mintNnsMaxByte = CType(strData(15), Integer)
         'コピーフラグ
-        [gudt項目Data](intI).mintCopyFlag = CType(strData(16), Integer)
+        gudt項目Data(intI).mintCopyFlag = CType(strData(16), Integer)
         'サポートメモ１
-        [gudt項目Data](intI).mstrMemo1 = strData(17)
+        gudt項目Data(intI).mstrMemo1 = strData(17)
         'サポートメモ２
-        [gudt項目Data](intI).mstrMemo2 = strData(18)
+        gudt項目Data(intI).mstrMemo2 = strData(18)
 
     End Sub
 
@@ -1139,15 +1139,15 @@ Public Class JanbookPrintForm
         For intI = intArrayStart To intArrayLimit
             Select Case intI
                 Case 0  '会社コード
-                    [gudtCommandData](1).mstrConnand = strData(0)
+                    gudtCommandData(1).mstrConnand = strData(0)
                 Case 1  '科目
-                    [gudtCommandData](2).mstrConnand = strData(1)
+                    gudtCommandData(2).mstrConnand = strData(1)
                 Case 2  '補助科目
-                    [gudtCommandData](3).mstrConnand = strData(2)
+                    gudtCommandData(3).mstrConnand = strData(2)
                 Case 3  '枝番
-                    [gudtCommandData](4).mstrConnand = strData(3)
+                    gudtCommandData(4).mstrConnand = strData(3)
                 Case 4  '伝票入力方法　0:仕訳　1:個数・単価　2:数量・単価
-                    [gudtCommandData](5).mstrConnand = strData(4)
+                    gudtCommandData(5).mstrConnand = strData(4)
             End Select
         Next
 
@@ -1199,7 +1199,7 @@ Public Class JanbookPrintForm
     Private Sub subHome_Key_Down(ByVal intTag As Integer)
         Dim intMasterNo As Integer
 
-        intMasterNo = [gudt項目Data](intTag).mintHome
+        intMasterNo = gudt項目Data(intTag).mintHome
         Dim sub_form = New frmMASTER_GET.mfrmMASTER_GET
         With sub_form
             .mobjCmn = gobjCommDB
