@@ -295,11 +295,10 @@ Public Class JanbookPrintForm
             If .KeyCode = Keys.ShiftKey Then
                 Exit Sub
             End If
-            ' 112 to 135 are Keys.F1 to Keys.F24. Subtracting 111 gives 1 to 24, the index used by
-            ' mcntFPintF_FUNC and gFkey.
-            If (e.KeyCode >= 112 And e.KeyCode <= 135) Then
+            ' F1 to F24 become 1 to 24, the index used by mcntFPintF_FUNC and gFkey.
+            If e.KeyCode >= Keys.F1 And e.KeyCode <= Keys.F24 Then
                 CntFP.Focus()
-                CntFP.cntFkey_Down_Chk(e.KeyCode - 111)
+                CntFP.cntFkey_Down_Chk(e.KeyCode - Keys.F1 + 1)
             ElseIf e.KeyCode = Keys.Home Then
                 Select Case Me.ActiveControl.Name
                     Case "txtMAKER"
