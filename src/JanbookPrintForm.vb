@@ -252,8 +252,7 @@ Public Class JanbookPrintForm
         CntFP.cntsubFP_Disp(1)       'ＥＳＣは使用不可
 
         With MrsMEISAI
-            .AlternatingRowsDefaultCellStyle.GradientColors = {Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer)),
-                                                                Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))}
+            .AlternatingRowsDefaultCellStyle.GradientColors = {Color.FromArgb(192, 255, 255), Color.FromArgb(192, 255, 255)}
             .AlternatingRowsDefaultCellStyle.GradientDirection = GradientDirection.Left
             .AlternatingRowsDefaultCellStyle.GradientStyle = GradientStyle.ForwardDiagonal
             .ShortcutKeyManager.Register(SelectionActions.MoveToNextCell, Keys.Enter)
@@ -762,9 +761,6 @@ Public Class JanbookPrintForm
         'データ出力（ＣＳＶ書出）
         '---------------------------------------------
 
-        Dim strOutputMsg As String      '出力したファイルパスとファイル名を保持
-        Dim ctlFlag As Integer
-
         With gobjCommDB
             If .FncGET_MSG(26, 26) Then
                 CntFP.mcntFPstrMsg = .mstrMsg_1
@@ -785,11 +781,8 @@ Public Class JanbookPrintForm
         gobjCommDB.mstrCSV_Write_Filter = "CSVファイル(*.csv)|*.CSV"   'ファイルフィルター認識（ex:EXCEL） ####
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".CSV"                                  'ファイルフィルター認識（ex:EXCEL）　####
         gobjCommDB.pfcCSV_Write_Main()
-        strOutputMsg = gobjCommDB.mstrCSV_Write_File_Name
-        ctlFlag = gobjCommDB.mintCSV_Write_Status
 
-
-        Select Case ctlFlag
+        Select Case gobjCommDB.mintCSV_Write_Status
             Case 0 '処理完了
                 With gobjCommDB
                     '"             ", "(( 帳票出力中 ))", "                          "
@@ -1130,12 +1123,7 @@ Public Class JanbookPrintForm
         'コマンドパラメータの設定
         Dim intI As Integer
 
-        Dim intArrayLimit As Integer
-        Dim intArrayStart As Integer
-
-        intArrayStart = 0
-        intArrayLimit = strData.GetUpperBound(0)
-        For intI = intArrayStart To intArrayLimit
+        For intI = 0 To strData.GetUpperBound(0)
             Select Case intI
                 Case 0  '会社コード
                     gudtCommandData(1).mstrConnand = strData(0)
@@ -1405,7 +1393,6 @@ Public Class JanbookPrintForm
     ''' Rows.Find uses in fncMaker_Nm_Get.
     ''' </summary>
     Public Sub subGetMakerNM()
-        Dim strSql As String = Nothing
         Dim primaryKey(0) As DataColumn
 
         If gdtbMaker Is Nothing Then
@@ -1523,9 +1510,9 @@ Public Class JanbookPrintForm
             Dim blnCheck_OK As Boolean
 
             '担当者の入力がある場合
-            fncTANTO_Cd = (CntHP.mcntHP_NAME(8))               '担当者コード取得
+            fncTANTO_Cd = CntHP.mcntHP_NAME(8)               '担当者コード取得
             gobjTanto.mintKAISYA = gintIni会社
-            gobjTanto.mlngCD = CType(fncTANTO_Cd, Integer)
+            gobjTanto.mlngCD = fncTANTO_Cd
             blnCheck_OK = gobjTanto.fncTANTO_Check()
             If blnCheck_OK Then
                 If blnCheck = False Then
@@ -1585,10 +1572,8 @@ Public Class JanbookPrintForm
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".PDF"                                  'ファイルフィルター認識（ex:EXCEL）　####
 
         gobjCommDB.pfcCSV_Write_Main()
-        Dim strOutputMsg As String = gobjCommDB.mstrCSV_Write_File_Name
-        Dim ctlFlag As Integer = gobjCommDB.mintCSV_Write_Status
 
-        Select Case ctlFlag
+        Select Case gobjCommDB.mintCSV_Write_Status
             Case 0 '処理完了
                 'PDF出力に成功しました。
                 With gobjCommDB
@@ -1628,7 +1613,7 @@ Public Class JanbookPrintForm
 
         End Select
 
-        Return ctlFlag
+        Return gobjCommDB.mintCSV_Write_Status
 
     End Function
 End Class
