@@ -397,7 +397,7 @@ Public Class JanbookPrintForm
                     If Fncデータ取得実行() Then
                         ' The save dialog comes first, and the report opens only when a file name
                         ' was accepted (status 0).
-                        If subPDFFile_Out() = 0 Then
+                        If fncPDFFile_Out() = 0 Then
                             gintPrintType = 3
                             mFrmRptPrint.ShowDialog()
                             mFrmRptPrint = Nothing
@@ -524,23 +524,23 @@ Public Class JanbookPrintForm
     ''' typed number is kept.
     ''' </summary>
     Private Sub SubChkHinban()
-        Dim ctl_DataTable As New DataTable
-        Dim ctl_DataRow As DataRow
+        Dim dtbHinban As New DataTable
+        Dim drHinban As DataRow
 
-        If gobjHinban.fncSQL_DataTable(FncEditHinbanSql(), ctl_DataTable) Then
-            If ctl_DataTable.Rows.Count > 0 Then
-                For Each ctl_DataRow In ctl_DataTable.Rows
+        If gobjHinban.fncSQL_DataTable(FncEditHinbanSql(), dtbHinban) Then
+            If dtbHinban.Rows.Count > 0 Then
+                For Each drHinban In dtbHinban.Rows
                     MrsMEISAI.RowCount += 1
                     MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "NO").Value = Format(MrsMEISAI.RowCount, "0")                        'NO
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "SYOHN_CD").Value = ctl_DataRow("SYOHN_CD")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "SYOHN_NM").Value = ctl_DataRow("SYOHN_NM")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "UKIN").Value = ctl_DataRow("UKIN")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "HINBAN").Value = ctl_DataRow("HINBAN")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "COLO_NO").Value = ctl_DataRow("COLO_NO")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "COLOR_NM").Value = ctl_DataRow("COLOR_NM")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "SSIZE_NM").Value = ctl_DataRow("SSIZE_NM")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "TYPE_CD").Value = ctl_DataRow("TYPE_CD")
-                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "TYPE_NM").Value = ctl_DataRow("TYPE_NM")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "SYOHN_CD").Value = drHinban("SYOHN_CD")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "SYOHN_NM").Value = drHinban("SYOHN_NM")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "UKIN").Value = drHinban("UKIN")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "HINBAN").Value = drHinban("HINBAN")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "COLO_NO").Value = drHinban("COLO_NO")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "COLOR_NM").Value = drHinban("COLOR_NM")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "SSIZE_NM").Value = drHinban("SSIZE_NM")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "TYPE_CD").Value = drHinban("TYPE_CD")
+                    MrsMEISAI.Item(MrsMEISAI.RowCount - 1, "TYPE_NM").Value = drHinban("TYPE_NM")
                 Next
                 txtMAKER.Text = ""
                 lblMAKERNM.Text = ""
@@ -1506,20 +1506,20 @@ Public Class JanbookPrintForm
 
         If gblnChk_Cancel = False Then
 
-            Dim fncTANTO_Cd As Long
+            Dim lngTANTO_Cd As Long
             Dim blnCheck_OK As Boolean
 
             '担当者の入力がある場合
-            fncTANTO_Cd = CntHP.mcntHP_NAME(8)               '担当者コード取得
+            lngTANTO_Cd = CntHP.mcntHP_NAME(8)               '担当者コード取得
             gobjTanto.mintKAISYA = gintIni会社
-            gobjTanto.mlngCD = fncTANTO_Cd
+            gobjTanto.mlngCD = lngTANTO_Cd
             blnCheck_OK = gobjTanto.fncTANTO_Check()
             If blnCheck_OK Then
                 If blnCheck = False Then
-                    Call subTANTO_OK(fncTANTO_Cd)
+                    Call subTANTO_OK(lngTANTO_Cd)
                 Else
                     If gobjTanto.mintPassWord = 0 Then
-                        Call subTANTO_OK(fncTANTO_Cd)
+                        Call subTANTO_OK(lngTANTO_Cd)
                     Else
                         gobjPassWord.ShowDialog()
                         If Not (gobjTanto.mintPassWord = gobjPassWord.mintPassWord) Then
@@ -1531,7 +1531,7 @@ Public Class JanbookPrintForm
                             gblnERR_On = True
                             Call subHome_Key_Down(0)
                         Else
-                            Call subTANTO_OK(fncTANTO_Cd)
+                            Call subTANTO_OK(lngTANTO_Cd)
                         End If
                     End If
                 End If
@@ -1563,7 +1563,7 @@ Public Class JanbookPrintForm
     ''' Reuses the CSV dialog fields of gobjCommDB for the PDF file. It always starts in
     ''' gstrIniPDF_PATH and returns the dialog status, where 0 means go on.
     ''' </summary>
-    Private Function subPDFFile_Out() As Integer
+    Private Function fncPDFFile_Out() As Integer
 
         gobjCommDB.mstrCSV_Write_Title = Replace(Replace(gHeaderTitle, " ", ""), "　", "") & "ＰＤＦ書出し"               'ファイル選択ダイアログタイトル名
         gobjCommDB.mstrCSV_Write_Path = gstrIniPDF_PATH
