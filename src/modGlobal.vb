@@ -27,7 +27,7 @@ Public Module modGlobal
     Public gintIni端末 As Integer
     Public gstrIni端末名称 As String
     Public glngIni担当者 As Long
-    Public gintInt複数起動 As Integer
+    Public gintIni複数起動 As Integer
     Public gstrIniオラクル As String
     Public gstrIniCSV_READ_PATH As String
     Public gstrIniCSV_READ_PATHLast As String
@@ -111,7 +111,7 @@ Public Module modGlobal
     Public gudt帳票ヘッダー項目Data(1) As 帳票ヘッダー項目Data
 
     Public Structure CommandData
-        Public mstrConnand As String
+        Public mstrCommand As String
     End Structure
     Public gudtCommandData(5) As CommandData
 
