@@ -19,7 +19,7 @@ Partial Class JanbookPrintForm
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.CntHP = New cntHaedPanel.cntHeadPanel()
+        Me.CntHP = New cntHeadPanel.cntHeadPanel()
         Me.CntFP = New cntFkeyPanel.cntFkeyPanel()
         Me.txtHINBAN = New NnsTextBox.NnsTextBox()
         Me.lblHINBAN = New System.Windows.Forms.Label()
@@ -246,7 +246,7 @@ Partial Class JanbookPrintForm
 
     End Sub
 
-    Friend WithEvents CntHP As cntHaedPanel.cntHeadPanel
+    Friend WithEvents CntHP As cntHeadPanel.cntHeadPanel
     Friend WithEvents CntFP As cntFkeyPanel.cntFkeyPanel
     Private WithEvents txtHINBAN As NnsTextBox.NnsTextBox
     Friend WithEvents lblHINBAN As System.Windows.Forms.Label

@@ -1,4 +1,4 @@
-Namespace cntHaedPanel
+Namespace cntHeadPanel
 
     ''' <summary>
     ''' The screen header: mcntHP_NAME(0) title, (1) program id, (2) version, (3)/(4) store, (5)/(6)

@@ -11,7 +11,7 @@ Public Class StartTests
         WriteSettings(10)
         RunUI(Sub()
                   Dim frm = StartForm()
-                  Dim objHP = Ctl(Of cntHaedPanel.cntHeadPanel)(frm, "CntHP")
+                  Dim objHP = Ctl(Of cntHeadPanel.cntHeadPanel)(frm, "CntHP")
                   Assert.Equal("10", objHP.mcntHP_NAME(8))
                   Assert.Equal("山田太郎", objHP.mcntHP_NAME(9))
                   Assert.Equal("JANBOOK印刷", objHP.mcntHP_NAME(0))
