@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Jobs 9 and 10: F8 writes the grid rows as CSV; F1 closes and keeps the settings.</summary>
+''' <summary>F8 writes the grid rows as CSV; F1 closes and keeps the settings.</summary>
 Public Class CsvTests
 
     Private ReadOnly mencSJIS As System.Text.Encoding = System.Text.Encoding.GetEncoding("Shift_JIS")

@@ -1,4 +1,4 @@
-''' <summary>Jobs 3, 5, 6 and 8: brand field, brand list, item number entry, row delete and F3.</summary>
+''' <summary>Brand field, brand list, item number entry, row delete and F3.</summary>
 Public Class ItemListTests
 
     ''' <summary>A-100: SYOHN and HINBAN (type 0); C-300: SYOHN only (1); D-400: HINBAN only (2), taxed by BUMON 2.</summary>

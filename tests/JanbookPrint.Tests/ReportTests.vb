@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Job 9: F5 preview, F6 print and F7 PDF of the JAN book pages.</summary>
+''' <summary>F5 preview, F6 print and F7 PDF of the JAN book pages.</summary>
 Public Class ReportTests
 
     ''' <summary>Item A-100 with nine variants, one of them EAN-8 (two pages), and C-300, whose code 0 is no JAN.</summary>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 2, 4 and 7: the staff search with its password, the brand search and the item search.</summary>
+''' <summary>The staff search with its password, the brand search and the item search.</summary>
 Public Class SearchTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Job 1: the start, the header, the F-keys and the screen definition file.</summary>
+''' <summary>The start, the header, the F-keys and the screen definition file.</summary>
 Public Class StartTests
 
     Private ReadOnly mstrDefFile As String = Application.StartupPath & "/INI/H9712MK_JANBOOK印刷.xml"
